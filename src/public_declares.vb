@@ -1,0 +1,9 @@
+Module public_declares
+    ''' <summary>
+    ''' frmPing passes the literal 3, not these names, so keep the values fixed.
+    ''' </summary>
+    Public Const log_user_online As Integer = 1
+    Public Const log_user_offline As Integer = 2
+    Public Const log_ping_success As Integer = 3
+    Public Const log_ping_failure As Integer = 4
+End Module
