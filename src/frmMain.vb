@@ -311,7 +311,7 @@ Public Class frmMain
                 tpc.setOnline(newState)
                 If oldState <> newState Then
                     tpc.setLastChange(Now)
-                    writeLogFile(tpc.getIP, "Computer " & tpc.getIP & " (" & tpc.getOwner & ") is now " & IIf(tpc.getOnline, "online", "offline"), IIf(tpc.getOnline, InformationEvents.StartupNowOnline, InformationEvents.Shutdown))
+                    writeLogFile(tpc.getIP, "Computer " & tpc.getIP & " (" & tpc.getOwner & ") is now " & IIf(tpc.getOnline, "online", "offline"), IIf(tpc.getOnline, log_user_online, log_user_offline))
                     If tpc.getEnableAlert Then tpc.setAlertToShow(True)
                 End If
             Catch ex As Exception
@@ -323,7 +323,7 @@ Public Class frmMain
                 tpc.enableAlert(False)
                 If oldState <> newState Then
                     tpc.setLastChange(Now)
-                    writeLogFile(tpc.getIP, "Computer " & tpc.getIP & " (" & tpc.getOwner & ") is now " & IIf(tpc.getOnline, "online", "offline"), IIf(tpc.getOnline, InformationEvents.StartupNowOnline, InformationEvents.Shutdown))
+                    writeLogFile(tpc.getIP, "Computer " & tpc.getIP & " (" & tpc.getOwner & ") is now " & IIf(tpc.getOnline, "online", "offline"), IIf(tpc.getOnline, log_user_online, log_user_offline))
                     If tpc.getEnableAlert Then tpc.setAlertToShow(True)
                 End If
             End Try
@@ -666,7 +666,7 @@ Public Class frmMain
     'eventid is a Networkmonitor enumartion
     Sub writeLogFile(ByVal source As String, ByVal message As String, ByVal eventID As Integer)
 
-        ' This is also called from the worker thread. eventID is an InformationEvents value, and
+        ' This is also called from the worker thread. eventID is a log_ constant of public_declares, and
         ' failures are swallowed so logging never stops a ping pass.
         If Not WriteToEventloggerToolStripMenuItem.Checked Then Exit Sub
 
