@@ -27,7 +27,7 @@ Public Class frmAdd
     Private Sub cmdCancel_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         ' Clearing pc makes getPC return Nothing, which marks a cancel.
         pc = Nothing
-        Visible = False
+        Close()
     End Sub
 
     Private Sub cmdOk_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
@@ -42,7 +42,7 @@ Public Class frmAdd
             pc.enableAlert(chkStatusAlert.Checked)
         End If
 
-        Visible = False
+        Close()
 
     End Sub
 

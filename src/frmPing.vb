@@ -22,8 +22,8 @@ Public Class frmPing
             'no close event when busy
             MsgBox("You have to wait until the ping process is done!", MsgBoxStyle.Information, "Impossible to close form")
         Else
-            ' Hiding keeps this instance and its pc for the next showing.
-            Me.Hide()
+            ' Closing, not hiding, ends the dialog: Mono enables the main window again only on close.
+            Me.Close()
         End If
     End Sub
 

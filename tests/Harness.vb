@@ -122,6 +122,7 @@ Public Class Harness
                                d.cmdClose.PerformClick()
                            End Sub)
         frm.mnuPingHost.PerformClick()
+        Assert.True(frm.Enabled)
         Return result
     End Function
 

@@ -51,6 +51,7 @@ Public Class MainWindowTests
             h.Answer(Of frmAdd)(Sub(d) d.cmdCancel.PerformClick())
             frm.cmdAdd.PerformClick()
             Assert.Equal(2, Harness.Rows(frm).Length)
+            Assert.True(frm.Enabled)
         End Using
     End Sub
 
@@ -68,6 +69,7 @@ Public Class MainWindowTests
                                 End Sub)
             frm.cmdModify.PerformClick()
             Assert.Equal("nohost.invalid|Nobody|", shown)
+            Assert.True(frm.Enabled)
             Assert.Equal("nohost.invalid|Old printer|offline", Harness.Rows(frm)(1))
             Assert.Contains("<owner>Old printer</owner>", h.DataText())
         End Using
