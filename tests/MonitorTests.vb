@@ -36,26 +36,27 @@ Public Class MonitorTests
     End Sub
 
     <Fact>
-    Public Sub OptionsAreKeptAndPingOfflineOnlySparesOnlineComputers()
+    Public Sub OptionsAreKeptAndTheTimerPingsOfflineComputersOnly()
         Using h As New Harness
             h.OptionsSet.AddRange({"Interval", "startInTray", "IntelliPing", "EventLogging"})
-            h.WriteList({"127.0.0.1", "Local host", "NULL", "false"})
+            h.WriteList({"127.0.0.1", "Local host", "NULL", "false"}, {"nohost.invalid", "Nobody", "NULL", "false"})
             Dim frm As frmMain = h.Start()
-            frm.sec30.PerformClick()
+            frm.sec5.PerformClick()
             frm.StartInSystemTrayToolStripMenuItem.PerformClick()
             frm.PingOfflineOnlyToolStripMenuItem.PerformClick()
             frm.WriteToEventloggerToolStripMenuItem.PerformClick()
 
             frm = h.Start()
-            Assert.Equal({"30 Seconds"}, From item In frm.PingIntervalToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)() Where item.Checked Select item.Text)
+            Assert.Equal({"5 Seconds"}, From item In frm.PingIntervalToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)() Where item.Checked Select item.Text)
             Assert.True(frm.StartInSystemTrayToolStripMenuItem.Checked)
             Assert.False(frm.Visible)
             Assert.True(frm.PingOfflineOnlyToolStripMenuItem.Checked)
             Assert.True(frm.WriteToEventloggerToolStripMenuItem.Checked)
 
             CType(Harness.Computers(frm)(1), Computer).setIP("nohost.invalid")
-            Harness.Pass(frm)
-            Assert.Equal({"nohost.invalid|Local host|online"}, Harness.Rows(frm))
+            CType(Harness.Computers(frm)(2), Computer).setIP("127.0.0.1")
+            Harness.Pump(Function() Harness.Rows(frm)(1).EndsWith("online"))
+            Assert.Equal("nohost.invalid|Local host|online", Harness.Rows(frm)(0))
         End Using
     End Sub
 
