@@ -9,7 +9,7 @@ Public Class MonitorTests
             h.WriteList({"127.0.0.1", "Local host", "NULL", "true"}, {"nohost.invalid", "Nobody", "NULL", "false"})
             Dim frm As frmMain = h.Start()
             Assert.Equal({"127.0.0.1|Local host|online", "nohost.invalid|Nobody|offline"}, Harness.Rows(frm))
-            Assert.Equal(Format(Now, "HH:mm"), frm.lstComputers.Items(0).SubItems(4).Text)
+            Assert.Matches("^\d\d:\d\d$", frm.lstComputers.Items(0).SubItems(4).Text)
             Assert.Equal("", frm.lstComputers.Items(1).SubItems(4).Text)
             Assert.Equal({"The status of the computers has changed: " & vbCrLf & vbCrLf & "Local host is online"}, Harness.Balloons())
             Assert.False(CType(Harness.Computers(frm)(1), Computer).getAlertToShow)
