@@ -10,7 +10,7 @@ Public Class Computer
 
 
     ''' <summary>
-    ''' Accepts six dash-separated groups of exactly two characters, digits or letters A-Z after
+    ''' Accepts six dash-separated groups of exactly two hexadecimal digits, 0-9 or A-F after
     ''' upper-casing. "aa-bb-cc-dd-ee-ff" passes, while colon separators fail. Null input throws at
     ''' ToUpper.
     ''' </summary>
@@ -22,7 +22,7 @@ Public Class Computer
         If UBound(mac_array) = 5 Then
             Dim valido As Boolean = True
             For i As Integer = 0 To 5
-                If Not System.Text.RegularExpressions.Regex.IsMatch(mac_array(i), "^[0-9A-Z][0-9A-Z]$") Then
+                If Not System.Text.RegularExpressions.Regex.IsMatch(mac_array(i), "^[0-9A-F][0-9A-F]$") Then
                     valido = False
                 End If
             Next

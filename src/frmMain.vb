@@ -35,8 +35,8 @@ Public Class frmMain
             sr.WriteLine("<computerlist>")
             For Each tpc As Computer In computers
                 sr.WriteLine("<computer>")
-                sr.WriteLine("<ip>" & tpc.getIP() & "</ip>")
-                sr.WriteLine("<owner>" & tpc.getOwner() & "</owner>")
+                sr.WriteLine("<ip>" & Security.SecurityElement.Escape(tpc.getIP()) & "</ip>")
+                sr.WriteLine("<owner>" & Security.SecurityElement.Escape(tpc.getOwner()) & "</owner>")
                 ' An empty MAC is written as the marker NULL, and readList turns it back into "".
                 If tpc.getMac = "" Then sr.WriteLine("<mac>NULL</mac>") Else sr.WriteLine("<mac>" & tpc.getMac() & "</mac>")
                 sr.WriteLine("<notify>" & IIf(tpc.getEnableAlert(), "true", "false") & "</notify>")
@@ -135,17 +135,18 @@ Public Class frmMain
             updateList()
 
         Catch ex As Exception
-
+            xmlReader.Close()
         End Try
 
     End Sub
 
     ''' <summary>
-    ''' Closing only hides the window to the tray. The exit menu items set exitCommandGiven first,
-    ''' and the tray icon is then removed so it doesn't linger.
+    ''' Closing only hides the window to the tray, unless Windows is shutting down or logging off.
+    ''' The exit menu items set exitCommandGiven first, and the tray icon is then removed so it
+    ''' doesn't linger.
     ''' </summary>
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If Not exitCommandGiven Then
+        If Not exitCommandGiven And e.CloseReason <> CloseReason.WindowsShutDown Then
             e.Cancel = True
             Me.Visible = False
             Me.Hide()
@@ -156,7 +157,9 @@ Public Class frmMain
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If AlreadyRunning() Then
+            exitCommandGiven = True
             Application.Exit()
+            Return
         End If
         exitCommandGiven = False
         With lstComputers
@@ -238,9 +241,9 @@ Public Class frmMain
                 If td.Year = 1 Then
                     .SubItems.Add("")
                 Else
-                    ' Only the day of the month is compared. A match shows just HH:mm, and
-                    ' anything else shows dd/MM/yyyy HH:mm.
-                    If td.Day = Now.Day Then
+                    ' A change made today shows just HH:mm, and anything else shows
+                    ' dd/MM/yyyy HH:mm.
+                    If td.Date = Now.Date Then
                         .SubItems.Add(Format(td, "HH:mm"))
                     Else
                         .SubItems.Add(Format(td, "dd/MM/yyyy HH:mm"))
@@ -315,12 +318,11 @@ Public Class frmMain
                     If tpc.getEnableAlert Then tpc.setAlertToShow(True)
                 End If
             Catch ex As Exception
-                ' A ping that throws marks the host offline and turns its alert flag off first, so
-                ' the check below never queues a balloon for it.
+                ' A ping that throws, such as for a name that can't be resolved, marks the host
+                ' offline.
                 newState = False
                 tpc.setOnline(False)
                 tpc.setAlertToShow(False)
-                tpc.enableAlert(False)
                 If oldState <> newState Then
                     tpc.setLastChange(Now)
                     writeLogFile(tpc.getIP, "Computer " & tpc.getIP & " (" & tpc.getOwner & ") is now " & IIf(tpc.getOnline, "online", "offline"), IIf(tpc.getOnline, log_user_online, log_user_offline))
@@ -587,10 +589,12 @@ Public Class frmMain
                     e.Graphics.DrawImage(ImageList1.Images(4), ImageLocation)
                 End If
             Case Else
-                Dim sf As New StringFormat
-                sf.Alignment = StringAlignment.Near
-                Dim fonz As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
-                e.Graphics.DrawString(e.SubItem.Text, fonz, Brushes.Black, e.Bounds, sf)
+                Using sf As New StringFormat
+                    sf.Alignment = StringAlignment.Near
+                    Using fonz As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
+                        e.Graphics.DrawString(e.SubItem.Text, fonz, Brushes.Black, e.Bounds, sf)
+                    End Using
+                End Using
         End Select
     End Sub
 

@@ -57,17 +57,17 @@ Public Class frmPing
         ' RunWorkerCompleted.
         For k = 0 To UBound(pingTimes) - 1
             Try
-                Dim ping As System.Net.NetworkInformation.Ping
-                ping = New System.Net.NetworkInformation.Ping()
-                ' Each ping waits at most 1000 ms, so an unreachable host takes about five
-                ' seconds.
-                Dim reply As PingReply = ping.Send(pc.getIP, 1000)
-                If (reply.Status = IPStatus.Success) Then
-                    pingTimes(k) = reply.RoundtripTime
-                Else
-                    pingTimes(k) = -1
-                    'Host is offline or blocking ICMP packets
-                End If
+                Using ping As New System.Net.NetworkInformation.Ping()
+                    ' Each ping waits at most 1000 ms, so an unreachable host takes about five
+                    ' seconds.
+                    Dim reply As PingReply = ping.Send(pc.getIP, 1000)
+                    If (reply.Status = IPStatus.Success) Then
+                        pingTimes(k) = reply.RoundtripTime
+                    Else
+                        pingTimes(k) = -1
+                        'Host is offline or blocking ICMP packets
+                    End If
+                End Using
 
             Catch ex As Exception
                 pingTimes(k) = -1
@@ -102,7 +102,7 @@ Public Class frmPing
             End If
         Else
             Me.lblResult.Text = "Ping failed!" & vbNewLine & vbNewLine & "host offline or blocking ICMP Ping"
-            frmMain.writeLogFile(pc.getIP, "Host " & pc.getIP & " pinged. But no reply was received!" & vbNewLine & "Conclusion: Host is offline or blocking the ICMP packets", 3)
+            frmMain.writeLogFile(pc.getIP, "Host " & pc.getIP & " pinged. But no reply was received!" & vbNewLine & "Conclusion: Host is offline or blocking the ICMP packets", log_ping_failure)
         End If
     End Sub
 

@@ -1,6 +1,6 @@
 Module public_declares
     ''' <summary>
-    ''' frmPing passes the literal 3, not these names, so keep the values fixed.
+    ''' frmPing passes the literal 3 for a successful check, so keep the values fixed.
     ''' </summary>
     Public Const log_user_online As Integer = 1
     Public Const log_user_offline As Integer = 2

@@ -5,6 +5,7 @@ Public Class MainWindowTests
 
     Private Shared ReadOnly LocalHost() As String = {"127.0.0.1", "Local host", "00-23-44-12-D2-A5", "true"}
     Private Shared ReadOnly NoHost() As String = {"nohost.invalid", "Nobody", "NULL", "false"}
+    Private Shared ReadOnly Ampersand() As String = {"nohost.invalid", "Smith & Sons <lab>", "NULL", "false"}
 
     <Fact>
     Public Sub StartShowsTheSavedComputers()
@@ -98,11 +99,11 @@ Public Class MainWindowTests
     <Fact>
     Public Sub SavedListIsReadBackWhole()
         Using h As New Harness
-            h.WriteList(LocalHost, NoHost)
+            h.WriteList(LocalHost, Ampersand, NoHost)
             h.Start().saveList()
             Dim read = From c As Computer In Harness.Computers(h.Start())
                        Select String.Join("|", c.getIP, c.getOwner, c.getMac, c.getEnableAlert)
-            Assert.Equal({"127.0.0.1|Local host|00-23-44-12-D2-A5|True", "nohost.invalid|Nobody||False"}, read)
+            Assert.Equal({"127.0.0.1|Local host|00-23-44-12-D2-A5|True", "nohost.invalid|Smith & Sons <lab>||False", "nohost.invalid|Nobody||False"}, read)
             Assert.Contains("<mac>NULL</mac>", h.DataText())
         End Using
     End Sub

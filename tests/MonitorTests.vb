@@ -19,6 +19,11 @@ Public Class MonitorTests
             Next
             Harness.Pass(frm)
             Assert.Empty(Harness.Balloons())
+
+            CType(Harness.Computers(frm)(1), Computer).setIP("nohost.invalid")
+            Harness.Pass(frm)
+            Assert.Equal({"The status of the computers has changed: " & vbCrLf & vbCrLf & "Local host is offline"}, Harness.Balloons())
+            Assert.True(CType(Harness.Computers(frm)(1), Computer).getEnableAlert)
         End Using
     End Sub
 
@@ -73,7 +78,7 @@ Public Class MonitorTests
             h.CheckPing(frm)
 
             Dim log As New EventLog("bvNetmon")
-            Assert.Equal({1L, 2L, 3L}, From entry As EventLogEntry In log.Entries Select entry.InstanceId)
+            Assert.Equal({1L, 2L, 4L}, From entry As EventLogEntry In log.Entries Select entry.InstanceId)
             Assert.Equal("Computer 127.0.0.1 (Local host) is now online", log.Entries(0).Message)
         End Using
     End Sub
