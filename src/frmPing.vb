@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports System.Net.NetworkInformation
 
 Public Class frmPing
-    'par contre je fais cet appel qui permet de dÈfinir une PC pour pinger un host
+    'par contre je fais cet appel qui permet de définir une PC pour pinger un host
     Private pc As Computer
     ''' <summary>
     ''' One round-trip time in ms per ping, -1 for a failed one; the loops use indexes 0 to 4, so a
@@ -31,7 +31,7 @@ Public Class frmPing
         ' Only a user close is blocked, so a system shutdown can still close the form while
         ' pinging.
         If Pinger.IsBusy And e.CloseReason = CloseReason.UserClosing Then
-            'on informe l'utilisateur qu'il ne peut pas fermer la fenetre en Èdekce518tant
+            'on informe l'utilisateur qu'il ne peut pas fermer la fenetre pendant le ping
             MsgBox("You have to wait until the ping process is done!", MsgBoxStyle.Information, "Impossible to close form")
 
             e.Cancel = True
@@ -77,28 +77,28 @@ Public Class frmPing
 
     Private Sub Pinger_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Pinger.RunWorkerCompleted
         Dim successPing As Integer = 0
-        Dim cumul As Integer = 0
+        Dim totalPingTime As Integer = 0
         For j = 0 To UBound(pingTimes) - 1
             If pingTimes(j) > -1 Then
                 'successful Ping
                 successPing = successPing + 1
-                cumul = cumul + pingTimes(j)
+                totalPingTime = totalPingTime + pingTimes(j)
             End If
         Next
 
         If successPing > 0 Then
             ' Int floors the mean: replies of 10, 11 and 14 ms give 35 / 3 = 11.67, shown as 11
             ' and judged LAN under the 12 ms limit.
-            Dim moy As Integer = Int(cumul / successPing)
+            Dim averagePing As Integer = Int(totalPingTime / successPing)
             'There was at least 1 successful ping
-            If moy < 12 Then
+            If averagePing < 12 Then
                 'host is on LAn
-                Me.lblResult.Text = "Host belongs to the LAN" & vbNewLine & vbNewLine & "Average ping = " & moy & " ms"
-                frmMain.writeLogFile(pc.getIP, "Host " & pc.getIP & " pinged. Average pingtime=" & moy & " ms" & vbNewLine & "Conclusion: Host belongs to the LAN", 3)
+                Me.lblResult.Text = "Host belongs to the LAN" & vbNewLine & vbNewLine & "Average ping = " & averagePing & " ms"
+                frmMain.writeLogFile(pc.getIP, "Host " & pc.getIP & " pinged. Average pingtime=" & averagePing & " ms" & vbNewLine & "Conclusion: Host belongs to the LAN", log_ping_success)
             Else
                 'host not on lan
-                Me.lblResult.Text = "Host seems to be connected through" & vbNewLine & "a WAN/Internet/VPN connection." & vbNewLine & vbNewLine & "Average ping = " & moy & " ms"
-                frmMain.writeLogFile(pc.getIP, "Host " & pc.getIP & " pinged. Average pingtime=" & moy & " ms" & vbNewLine & "Conclusion: Host belongs to a WAN/Internet/VPN Connection", 3)
+                Me.lblResult.Text = "Host seems to be connected through" & vbNewLine & "a WAN/Internet/VPN connection." & vbNewLine & vbNewLine & "Average ping = " & averagePing & " ms"
+                frmMain.writeLogFile(pc.getIP, "Host " & pc.getIP & " pinged. Average pingtime=" & averagePing & " ms" & vbNewLine & "Conclusion: Host belongs to a WAN/Internet/VPN Connection", log_ping_success)
             End If
         Else
             Me.lblResult.Text = "Ping failed!" & vbNewLine & vbNewLine & "host offline or blocking ICMP Ping"

@@ -1,6 +1,6 @@
 Module public_declares
     ''' <summary>
-    ''' frmPing passes the literal 3 for a successful check, so keep the values fixed.
+    ''' The event ids written to the bvNetmon log; keep the values fixed.
     ''' </summary>
     Public Const log_user_online As Integer = 1
     Public Const log_user_offline As Integer = 2
