@@ -20,13 +20,13 @@ Public Class Computer
         ' UBound of 5 means exactly six groups, so a trailing dash, which adds an empty group,
         ' fails.
         If UBound(mac_array) = 5 Then
-            Dim valido As Boolean = True
+            Dim valid As Boolean = True
             For i As Integer = 0 To 5
                 If Not System.Text.RegularExpressions.Regex.IsMatch(mac_array(i), "^[0-9A-F][0-9A-F]$") Then
-                    valido = False
+                    valid = False
                 End If
             Next
-            Return valido
+            Return valid
         Else
             Return False
         End If
