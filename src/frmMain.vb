@@ -155,7 +155,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If AlreadyRunning() Then
             exitCommandGiven = True
             Application.Exit()
@@ -176,13 +176,13 @@ Public Class frmMain
 
         ' SaveSetting stores Booleans as "True" or "False". The comparisons here are case-exact,
         ' so the "false" defaults never match.
-        Dim Sss, Semaillogging, startInTray As String
+        Dim pingOfflineOnly, eventLogging, startInTray As String
         startInTray = "" & GetSetting("Network Monitor", "Settings", "startInTray", "false")
-        Sss = "" & GetSetting("Network Monitor", "Settings", "IntelliPing", "false")
-        If Sss = "True" Then PingOfflineOnlyToolStripMenuItem.Checked = True
-        Semaillogging = "" & GetSetting("Network Monitor", "Settings", "EventLogging", "false")
+        pingOfflineOnly = "" & GetSetting("Network Monitor", "Settings", "IntelliPing", "false")
+        If pingOfflineOnly = "True" Then PingOfflineOnlyToolStripMenuItem.Checked = True
+        eventLogging = "" & GetSetting("Network Monitor", "Settings", "EventLogging", "false")
         ' The string is converted to Boolean here, and both "True" and "false" convert.
-        If Semaillogging Then WriteToEventloggerToolStripMenuItem.Checked = True
+        If eventLogging Then WriteToEventloggerToolStripMenuItem.Checked = True
 
         readList()
         loadInterval()
@@ -264,14 +264,12 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' OkCancel Or AbortRetryIgnore is 1 Or 2 = 3, which is the Yes/No/Cancel button set.
-    ''' DefaultButton3 makes Cancel the default, and 6 is the Yes result. The list is saved even
-    ''' when the user answers No.
+    ''' DefaultButton3 makes Cancel the default. The list is saved even when the user answers No.
     ''' </summary>
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click, cmdDelete.Click
         If selectedIndex > -1 And selectedIndex < computers.Count Then
-            Dim h As Integer = MsgBox("Are you sure you want to delete this computer?", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.DefaultButton3, "Delete computer?")
-            If h = 6 Then
+            Dim answer As MsgBoxResult = MsgBox("Are you sure you want to delete this computer?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.DefaultButton3, "Delete computer?")
+            If answer = MsgBoxResult.Yes Then
                 computers.Remove(selectedIndex + 1)
                 updateList()
             End If
@@ -369,7 +367,7 @@ Public Class frmMain
         Me.Show()
         WindowState = FormWindowState.Normal
     End Sub
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         NotifyIcon1.Visible = False
     End Sub
 
@@ -545,9 +543,9 @@ Public Class frmMain
             e.DrawBackground()
             sf.Alignment = StringAlignment.Near
             sf.LineAlignment = StringAlignment.Center
-            Using fonz As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
+            Using textFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
                 e.Graphics.DrawString(e.Header.Text, _
-                                      fonz, _
+                                      textFont, _
                                       Brushes.Black, _
                                       e.Bounds, _
                                       sf)
@@ -557,8 +555,6 @@ Public Class frmMain
 
     Private Sub lstComputers_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lstComputers.DrawItem 'lstComputers
         If (e.State And ListViewItemStates.Selected) <> 0 Then
-            Dim r As RectangleF = e.Bounds
-            r.X = r.X - 20
             e.Graphics.FillRectangle(Brushes.CornflowerBlue, e.Bounds)
         Else
             e.Graphics.FillRectangle(Brushes.White, e.Bounds)
@@ -579,8 +575,8 @@ Public Class frmMain
             Case 5
                 If c.getEnableAlert Then
                     Dim sb As Rectangle = e.SubItem.Bounds
-                    Dim temp As Image = ImageList1.Images(4)
-                    Dim ImageWidth As Integer = Int(temp.Width / 2)
+                    Dim bellImage As Image = ImageList1.Images(4)
+                    Dim ImageWidth As Integer = Int(bellImage.Width / 2)
                     ' This centres on half the image width, then shifts 5 px left. For example, a
                     ' 16 px bell in the 50 px column gives (50 - 8) / 2 = 21, so X = left + 16.
                     Dim ImageLocationX As Integer = (sb.Right - sb.Left - ImageWidth) / 2
@@ -591,8 +587,8 @@ Public Class frmMain
             Case Else
                 Using sf As New StringFormat
                     sf.Alignment = StringAlignment.Near
-                    Using fonz As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
-                        e.Graphics.DrawString(e.SubItem.Text, fonz, Brushes.Black, e.Bounds, sf)
+                    Using textFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
+                        e.Graphics.DrawString(e.SubItem.Text, textFont, Brushes.Black, e.Bounds, sf)
                     End Using
                 End Using
         End Select
@@ -614,14 +610,14 @@ Public Class frmMain
         SaveSetting("Network Monitor", "Settings", "startInTray", StartInSystemTrayToolStripMenuItem.Checked)
     End Sub
 
-    Dim paintedAllready As Boolean
+    Dim paintedAlready As Boolean
     ''' <summary>
     ''' Showing the form after Load makes it visible again, so the tray-start option hides it once
     ''' more on the first paint.
     ''' </summary>
     Private Sub frmMain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        If paintedAllready Then Return
-        paintedAllready = True
+        If paintedAlready Then Return
+        paintedAlready = True
         If StartInSystemTrayToolStripMenuItem.Checked Then
             Me.Visible = False
             Me.Hide()
@@ -714,19 +710,19 @@ Public Class frmMain
     ''' falls through and the default False is returned.
     ''' </summary>
     Private Function AlreadyRunning() As Boolean
-        Dim CurrenProcessId As Integer
+        Dim processIndex As Integer
         ' Save the current process information.
-        Dim CurThisProcecess As Process = Process.GetCurrentProcess()
+        Dim CurThisProcess As Process = Process.GetCurrentProcess()
         ' Retrieve the process name.
-        Dim CurThisProcessName As String = CurThisProcecess.ProcessName
+        Dim CurThisProcessName As String = CurThisProcess.ProcessName
         ' Retrieve all the processes with the same name.
         Dim CurRunningProcess() As Process = Process.GetProcessesByName(CurThisProcessName)
         ' Return true if there is more than one instance of the process running.
         If CurRunningProcess.Length = 1 Then
             Return False
         Else
-            For CurrenProcessId = 0 To CurRunningProcess.Length - 1
-                If CurRunningProcess(CurrenProcessId).StartTime < CurThisProcecess.StartTime Then
+            For processIndex = 0 To CurRunningProcess.Length - 1
+                If CurRunningProcess(processIndex).StartTime < CurThisProcess.StartTime Then
                     Return True
                 End If
             Next
