@@ -582,7 +582,7 @@ Public Class frmMain
                     Dim ImageLocationX As Integer = (sb.Right - sb.Left - ImageWidth) / 2
                     Dim ImageLocation As PointF = e.SubItem.Bounds.Location
                     ImageLocation.X = ImageLocation.X + ImageLocationX - 5
-                    e.Graphics.DrawImage(ImageList1.Images(4), ImageLocation)
+                    e.Graphics.DrawImage(bellImage, ImageLocation)
                 End If
             Case Else
                 Using sf As New StringFormat
